@@ -266,10 +266,11 @@ Public Class DORMELIN_scenery_package
 
         If buildZipFile Then
 
-            'Write all filenames needed for zipfile
-            Dim zipStream As New ZipOutputStream(myFile)
+            'Write all filenames needed for zipfile; NameTransform Nothing keeps the entry names
+            'as written, with their leading separator, which readOrInstallPackage relies on
+            Dim zipStream As New ZipOutputStream(myFile) With {.NameTransform = Nothing}
             CabFileNumber = 1
-            For Each dir In mySourceDirectories
+            For Each dir As DORMELIN_folder In mySourceDirectories
                 Dim s1 As String = dir.Path.Replace(mySource, "")
                 For Each file As DORMELIN_file In dir.Files
                     If file.CabFileNumber <> CabFileNumber Then
@@ -277,7 +278,7 @@ Public Class DORMELIN_scenery_package
                         zipStream.Close()
                         myFile.Close()
                         myFile = New IO.FileStream(filename.Replace(".nl2", "_" & CabFileNumber.ToString("D3")), IO.FileMode.Create)
-                        zipStream = New ZipOutputStream(myFile)
+                        zipStream = New ZipOutputStream(myFile) With {.NameTransform = Nothing}
                     End If
                     Dim entry As New ZipEntry(s1 & "\" & IO.Path.GetFileName(file.FileName))
                     zipStream.PutNextEntry(entry)
