@@ -330,9 +330,8 @@ Public Class PELVETIX_Main
         Dim myNL2000Packages = IO.Directory.GetFiles(myPackagesPath)
         Dim myNL2000Package As DORMELIN_scenery_package
         For Each file In myNL2000Packages
-            ' Only files whose extension is exactly ".nl2" are loaded, because this comparison is
-            ' case-sensitive.
-            If Path.GetExtension(file) = ".nl2" Then
+            ' Files ending in ".nl2" in any case are loaded, as the wizard installs them.
+            If Path.GetExtension(file).ToLower = ".nl2" Then
                 myNL2000Package = New DORMELIN_scenery_package
                 myNL2000Package.readPackage(file)
                 myNL2000Package.FileName = file
@@ -1003,7 +1002,7 @@ Public Class PELVETIX_Main
             changeUiState(myStates.SelectPackageDir)
             Application.DoEvents()
             ' Button_select_package_directory_Click hides the panel. Its button is enabled only
-            ' while the typed directory exists and holds at least one file of any kind.
+            ' while the typed directory exists and holds at least one .nl2 file.
             While Panel_package_directory.Visible = True
                 If myExit Then Return
                 Application.DoEvents()
@@ -1060,7 +1059,7 @@ Public Class PELVETIX_Main
         ' Any text set while the panel is hidden leaves Next disabled and the warning visible.
         If Me.Panel_package_directory.Visible Then
             If IO.Directory.Exists(TextBox_package_directory.Text) Then
-                Dim nl2Files() As String = IO.Directory.GetFiles(TextBox_package_directory.Text)
+                Dim nl2Files() As String = Array.FindAll(IO.Directory.GetFiles(TextBox_package_directory.Text), Function(f) Path.GetExtension(f).ToLower = ".nl2")
                 If nl2Files.Length > 0 Then
                     Me.Button_select_package_directory.Enabled = True
                     Me.Label_no_packages.Visible = False
