@@ -519,6 +519,9 @@ Public Class DORMELIN_scenery_package
                         zipStream = New ZipInputStream(myFile)
                     End If
                     Dim z As ZipEntry = zipStream.GetNextEntry
+                    'Read the entry once, as it may be written to the folders of both simulators
+                    Dim entryData As New IO.MemoryStream
+                    zipStream.CopyTo(entryData)
                     Dim NumberOfFsApps As Integer = 1
                     Dim fullTargetPath As String
                     If FsxDir <> "" And EspDir <> "" Then
@@ -528,32 +531,32 @@ Public Class DORMELIN_scenery_package
                         If FsxDir <> "" Then
                             fullTargetPath = FsxDir & z.Name.Replace("@fs", "").Substring(1)
                             If IsInsideFolder(FsxDir, fullTargetPath) Then
-                                InstallFile(zipStream, z, fullTargetPath, NumberOfFsApps)
+                                InstallFile(entryData, z, fullTargetPath, NumberOfFsApps)
                             End If
                         End If
                         If EspDir <> "" Then
                             fullTargetPath = EspDir & z.Name.Replace("@fs", "").Substring(1)
                             If IsInsideFolder(EspDir, fullTargetPath) Then
-                                InstallFile(zipStream, z, fullTargetPath, NumberOfFsApps)
+                                InstallFile(entryData, z, fullTargetPath, NumberOfFsApps)
                             End If
                         End If
                     ElseIf z.Name.ToLower.Contains("@mydocs") Then
                         If MyFsxDir <> "" Then
                             fullTargetPath = MyFsxDir & z.Name.Replace("@mydocs", "").Substring(1)
                             If IsInsideFolder(MyFsxDir, fullTargetPath) Then
-                                InstallFile(zipStream, z, fullTargetPath, NumberOfFsApps)
+                                InstallFile(entryData, z, fullTargetPath, NumberOfFsApps)
                             End If
                         End If
                         If MyEspDir <> "" Then
                             fullTargetPath = MyEspDir & z.Name.Replace("@mydocs", "").Substring(1)
                             If IsInsideFolder(MyEspDir, fullTargetPath) Then
-                                InstallFile(zipStream, z, fullTargetPath, NumberOfFsApps)
+                                InstallFile(entryData, z, fullTargetPath, NumberOfFsApps)
                             End If
                         End If
                     Else
                         fullTargetPath = installDir & "\" & myDestDir & z.Name
                         If IsInsideFolder(installDir & "\", fullTargetPath) Then
-                            InstallFile(zipStream, z, fullTargetPath, 1)
+                            InstallFile(entryData, z, fullTargetPath, 1)
                         End If
                     End If
                 Next
@@ -564,7 +567,8 @@ Public Class DORMELIN_scenery_package
         myFile.Close()
     End Sub
 
-    Private Sub InstallFile(ByVal zipStream As ZipInputStream, ByVal entry As ZipEntry, ByVal targetFullPath As String, ByVal NumberOfFsApps As Int32)
+    Private Sub InstallFile(ByVal zipStream As IO.Stream, ByVal entry As ZipEntry, ByVal targetFullPath As String, ByVal NumberOfFsApps As Int32)
+        zipStream.Position = 0
         Dim TargetDirectory As String = IO.Path.GetDirectoryName(targetFullPath)
         If Not IO.Directory.Exists(TargetDirectory) Then
             IO.Directory.CreateDirectory(TargetDirectory)
