@@ -23,6 +23,12 @@ Public Class PackageTests
         Assert.Equal("2.95 KB" & vbCrLf & "4 files", package.getTotalSize)
         ' big.bin fills the first part past 1000 bytes, so the other files go to A_002.
         Assert.True(File.Exists(Path.Combine(root, "A_002")))
+
+        ' A picture of more than 64 KB reads back whole.
+        package.Bmp = New Drawing.Bitmap(200, 150)
+        package.savePackage(Path.Combine(root, "big picture.nl2"), False, 0)
+        package.readPackage(Path.Combine(root, "big picture.nl2"))
+        Assert.Equal(New Drawing.Size(200, 150), package.Bmp.Size)
     End Sub
 
     <Fact>
@@ -48,12 +54,17 @@ Public Class PackageTests
         Assert.Equal("fs file", File.ReadAllText(placed(3)))
         Assert.Equal("docs file", File.ReadAllText(placed(5)))
 
-        ' As the installer does: the kept copy is read back with its install folder.
+        ' As the installer does: the kept copy is read back with its install folder. Its stored
+        ' file name still names the package it was made from, in another folder, which stays.
         package.InstallPath = install
-        package.savePackage(Path.Combine(root, "kept.nl2"), False, 0)
+        package.FileName = fileName
+        Directory.CreateDirectory(Path.Combine(root, "kept"))
+        package.savePackage(Path.Combine(root, "kept", "kept.nl2"), False, 0)
         Dim kept As New DORMELIN_scenery_package
-        kept.readPackage(Path.Combine(root, "kept.nl2"))
-        kept.FileName = Path.Combine(root, "kept.nl2")
+        kept.readPackage(Path.Combine(root, "kept", "kept.nl2"))
+        kept.uninstallPackage(fsx, esp, docsFsx, docsEsp)
+        Assert.True(File.Exists(fileName))
+        kept.FileName = Path.Combine(root, "kept", "kept.nl2")
         kept.uninstallPackage(fsx, esp, docsFsx, docsEsp)
 
         For Each file As String In placed

@@ -26,6 +26,7 @@ Public Class DORMELIN_scenery_package
     Dim myShuttingDown As Boolean
     Dim myFileName As String = ""
     Dim myInstallPath As String = ""
+    Dim myPackageFolder As String = ""
     Dim mySourceDirectories As Collection
 
     Dim myZippedFiles As Collection
@@ -283,11 +284,11 @@ Public Class DORMELIN_scenery_package
                     Dim entry As New ZipEntry(s1 & "\" & IO.Path.GetFileName(file.FileName))
                     zipStream.PutNextEntry(entry)
                     RaiseEvent ZipFile(file.FileName)
-                    Dim f As New IO.FileStream(file.FileName, IO.FileMode.Open)
-                    Dim b(file.FileLength) As Byte
-                    f.Read(b, 0, file.FileLength)
-                    zipStream.Write(b, 0, file.FileLength)
-                    f.Close()
+                    Using f As New IO.FileStream(file.FileName, IO.FileMode.Open, IO.FileAccess.Read)
+                        Dim b(file.FileLength) As Byte
+                        f.Read(b, 0, file.FileLength)
+                        zipStream.Write(b, 0, file.FileLength)
+                    End Using
                 Next
             Next
             zipStream.Close()
@@ -365,7 +366,10 @@ Public Class DORMELIN_scenery_package
             End Try
         Next
 
-        IO.File.Delete(myFileName)
+        'The package file is deleted only inside the folder that the package was read from
+        If IsInsideFolder(myPackageFolder, myFileName) Then
+            IO.File.Delete(myFileName)
+        End If
 
     End Sub
 
@@ -377,6 +381,7 @@ Public Class DORMELIN_scenery_package
 
         'Open infile for reading
         Dim myFile As New IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
+        myPackageFolder = IO.Path.GetDirectoryName(IO.Path.GetFullPath(filename))
 
         'create some variables
         Dim buf(4) As Byte
@@ -419,8 +424,9 @@ Public Class DORMELIN_scenery_package
         'Get Bitmap
         myFile.Read(buf, 0, 4) 'length of bitmap
         i = bytes2int(buf)
-        myFile.Read(buf1, 0, i) 'read bitmap
-        Dim ms As New IO.MemoryStream(buf1)
+        Dim bmpBuf(i - 1) As Byte
+        myFile.Read(bmpBuf, 0, i) 'read bitmap
+        Dim ms As New IO.MemoryStream(bmpBuf)
         myBmp = New Bitmap(ms)
 
         'Get Source
@@ -508,6 +514,8 @@ Public Class DORMELIN_scenery_package
                 For Each file As DORMELIN_file In dir.Files
                     System.Threading.Thread.Sleep(10)
                     If Me.myShuttingDown Then
+                        zipStream.Close()
+                        myFile.Close()
                         Exit Sub
                     End If
                     RaiseEvent ProgressFilename(file.FileName)
@@ -579,6 +587,7 @@ Public Class DORMELIN_scenery_package
         Dim bytesLeft As Long = entry.Size
         While bytesLeft > bufsize
             If Me.myShuttingDown Then
+                targetFile.Close()
                 Exit Sub
             End If
             zipStream.Read(buf, 0, bufsize)
