@@ -78,6 +78,36 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub TheProgressStripesScaleOverTheRangeAndEmptyAtItsMinimum()
+        Dim progress As New PELVETIX_Progressbar
+        progress.Minimum = 50
+        progress.Maximum = 150
+        progress.Value = 150
+        Assert.Equal(progress.VE_progressbar1.prb1.Width - 2, progress.VE_progressbar1.lblRed.Width)
+        progress.Value = 50
+        Assert.Equal(0, progress.VE_progressbar1.lblRed.Width)
+    End Sub
+
+    <Fact>
+    Public Sub StartTakesESPWhenFSXHasAnEmptyAppPathAndNoUserKey()
+        For Each simulator As String In {"FSX", "ESP"}
+            Directory.CreateDirectory(Path.Combine(root, "Microsoft", simulator))
+            File.WriteAllText(Path.Combine(root, "Microsoft", simulator, simulator.ToLower & ".CFG"), "")
+            File.WriteAllText(Path.Combine(root, "Microsoft", simulator, "Scenery.CFG"), "[General]")
+        Next
+        ' tests/run.sh gives Mono a registry of its own, with no current-user keys.
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\10.0").SetValue("AppPath", "")
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Microsoft ESP\1.0").SetValue("AppPath", "ESP folder")
+        SetPrivate(installer, "ApplicationData", root)
+        SetPrivate(installer, "CommonApplicationData", root)
+
+        CallPrivate(installer, "findFsPath")
+
+        Assert.True(String.IsNullOrEmpty(GetPrivate(installer, "myFsxExePath")))
+        Assert.Equal("ESP folder", GetPrivate(installer, "myEspExePath"))
+    End Sub
+
+    <Fact>
     Public Sub TheCopyrightNoticeIsThereInEnglishDutchAndFun()
         Assert.StartsWith("DORMELIN scenery packages - copyright notice", installer.getEulaText("eula_en.txt"))
         Assert.StartsWith("DORMELIN scenery pakketten", installer.getEulaText("eula_nl.txt"))

@@ -45,6 +45,10 @@ Module TestSupport
         Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    Function GetPrivate(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
     Sub SetPrivate(ByVal target As Object, ByVal name As String, ByVal value As Object)
         target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
     End Sub

@@ -10,7 +10,9 @@ if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command
 fi
 dotnet build examples/MakePackage/MakePackage.vbproj -nologo -v q
 dotnet build tests/Tests.vbproj -nologo -v q
-rm -rf "${TMPDIR:-/tmp}/pelvetix-tests"
+work="${TMPDIR:-/tmp}/pelvetix-tests"
+rm -rf "$work" && mkdir -p "$work/home"
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
-MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll -parallel none | tee /tmp/pelvetix-tests.log
+# Mono's registry and the user's home are the tests' own, so the machine's are left as they are.
+MONO_REGISTRY_PATH="$work/registry" HOME="$work/home" MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll -parallel none | tee /tmp/pelvetix-tests.log
 awk -F'[:,] *' '/Total:/ {print "tests: " $2 - $4 - $6 - $8 " passed, " $4 + $6 " failed, " $8 " skipped"}' /tmp/pelvetix-tests.log

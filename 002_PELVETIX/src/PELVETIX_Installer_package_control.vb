@@ -15,7 +15,6 @@ Public Class PELVETIX_Installer_package_control
     Public Event Deselected(Sender As PELVETIX_Installer_package_control, Button As MouseButtons)
     Private myPackage As DORMELIN_scenery_package
     Private mySelected As Boolean
-    Private myGr As Graphics
     Private myEnabledFsX As Boolean = False
     Private myEnabledESP As Boolean = False
 #End Region
@@ -111,7 +110,6 @@ Public Class PELVETIX_Installer_package_control
     End Sub
 
     Private Sub PELVETIX_Installer_package_control_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        myGr = Me.CreateGraphics
         ' This raises Deselected once while loading and paints the entry white.
         SelectControl(False, MouseButtons.None)
         PictureBox1.Top = 4
@@ -163,12 +161,14 @@ Public Class PELVETIX_Installer_package_control
 
     Private Sub PELVETIX_Installer_package_control_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' A selected entry gets a full border. Others get only top and bottom lines.
-        If mySelected Then
-            myGr.DrawRectangle(New Pen(System.Drawing.Color.FromArgb(84, 86, 128)), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
-        Else
-            myGr.DrawLine(New Pen(System.Drawing.Color.FromArgb(84, 86, 128)), 0, 0, Me.Width, 0)
-            myGr.DrawLine(New Pen(System.Drawing.Color.FromArgb(84, 86, 128)), 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
-        End If
+        Using myPen As New Pen(System.Drawing.Color.FromArgb(84, 86, 128))
+            If mySelected Then
+                e.Graphics.DrawRectangle(myPen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Else
+                e.Graphics.DrawLine(myPen, 0, 0, Me.Width, 0)
+                e.Graphics.DrawLine(myPen, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+            End If
+        End Using
     End Sub
 
     ''' <summary>

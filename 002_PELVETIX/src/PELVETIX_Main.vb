@@ -266,16 +266,16 @@ Public Class PELVETIX_Main
             Dim myKey As RegistryKey
             myKey = Registry.LocalMachine
             myKey = myKey.OpenSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\10.0")
-            ' A missing value compares equal to "" in VB, which sends the lookup on to the
-            ' current-user hive.
-            myFsxExePath = Replace(myKey.GetValue("AppPath"), "\\", "\")
+            ' A missing key or value reads as Nothing, which compares equal to "" in VB and sends
+            ' the lookup on to the current-user hive.
+            myFsxExePath = Replace(myKey?.GetValue("AppPath"), "\\", "\")
             If myFsxExePath = "" Then
                 ErrorLevel += 2
                 'FSX - wrong values in MSI
 
                 myKey = Registry.CurrentUser
                 myKey = myKey.OpenSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\10.0")
-                myFsxExePath = Replace(myKey.GetValue("AppPath"), "\\", "\")
+                myFsxExePath = Replace(myKey?.GetValue("AppPath"), "\\", "\")
                 If myFsxExePath = "" Then
                     ErrorLevel += 4
                     'FSX - wrong values in ACN
@@ -300,14 +300,14 @@ Public Class PELVETIX_Main
             Dim myKey As RegistryKey
             myKey = Registry.LocalMachine
             myKey = myKey.OpenSubKey("SOFTWARE\Microsoft\Microsoft ESP\1.0")
-            myEspExePath = Replace(myKey.GetValue("AppPath"), "\\", "\")
+            myEspExePath = Replace(myKey?.GetValue("AppPath"), "\\", "\")
             If myEspExePath = "" Then
                 ErrorLevel += 16
                 'ESP - wrong values in MSI
 
                 myKey = Registry.CurrentUser
                 myKey = myKey.OpenSubKey("SOFTWARE\Microsoft\Microsoft ESP\1.0")
-                myEspExePath = Replace(myKey.GetValue("AppPath"), "\\", "\")
+                myEspExePath = Replace(myKey?.GetValue("AppPath"), "\\", "\")
                 If myEspExePath = "" Then
                     ErrorLevel += 32
                     'ESP - wrong values in ACN
@@ -1166,10 +1166,11 @@ Public Class PELVETIX_Main
     End Sub
 
     Private Sub PictureBox3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.DoubleClick
-        Dim myg As Graphics = PictureBox2.CreateGraphics
-        ' The version is drawn straight onto PictureBox2's surface, so it disappears at the next
-        ' repaint. The y value places it at the bottom of the form in PictureBox2's coordinates.
-        myg.DrawString(Label_Version.Text, Label_Version.Font, New System.Drawing.SolidBrush(Label_Version.ForeColor), 16, Me.Height - PictureBox2.Top - Label_Version.Height)
+        Using myg As Graphics = PictureBox2.CreateGraphics, myBrush As New System.Drawing.SolidBrush(Label_Version.ForeColor)
+            ' The version is drawn straight onto PictureBox2's surface, so it disappears at the next
+            ' repaint. The y value places it at the bottom of the form in PictureBox2's coordinates.
+            myg.DrawString(Label_Version.Text, Label_Version.Font, myBrush, 16, Me.Height - PictureBox2.Top - Label_Version.Height)
+        End Using
     End Sub
 
     Private Sub Button_CheckNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_CheckNew.Click

@@ -3,7 +3,6 @@
 ''' properties are write-only, so callers must keep their own copy of the values.
 ''' </summary>
 Public Class PELVETIX_Progressbar
-    Private myGr As Drawing.Graphics
     Public WriteOnly Property package() As Typelib.DORMELIN_scenery_package
         Set(ByVal value As Typelib.DORMELIN_scenery_package)
             ' value must not be Nothing, since Name and Bmp are read without a check.
@@ -34,7 +33,6 @@ Public Class PELVETIX_Progressbar
     End Property
     Private Sub PELVETIX_Progressbar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BackColor = Color.White
-        myGr = Me.CreateGraphics()
         PictureBox1.Top = 4
         ' Leaves 4 px above and below the picture: with the designer's 98 px picture the panel
         ' becomes 106 px high.
@@ -44,13 +42,12 @@ Public Class PELVETIX_Progressbar
         Label_file_progress.Top = Me.Height - Label_file_progress.Height - 4
     End Sub
 
-    ''' <summary>
-    ''' Draws with myGr, which is only created in Load, so this relies on Load having run first.
-    ''' </summary>
     Private Sub PELVETIX_Progressbar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        'bovenste lijn
-        myGr.DrawLine(New Pen(Color.FromArgb(84, 86, 128)), 0, 0, Me.Width, 0)
-        'onderste lijn
-        myGr.DrawLine(New Pen(Color.FromArgb(84, 86, 128)), 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        Using myPen As New Pen(Color.FromArgb(84, 86, 128))
+            'bovenste lijn
+            e.Graphics.DrawLine(myPen, 0, 0, Me.Width, 0)
+            'onderste lijn
+            e.Graphics.DrawLine(myPen, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        End Using
     End Sub
 End Class

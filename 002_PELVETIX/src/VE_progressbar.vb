@@ -30,9 +30,9 @@ Public Class VE_progressbar
             Return myValue
         End Get
         Set(ByVal Value As Long)
-            ' Values equal to Minimum or outside the range are ignored, leaving the stripes
-            ' unchanged.
-            If Value <= myMaximum And Value > myMinimum Then
+            ' Values outside the range are ignored, leaving the stripes unchanged. Minimum
+            ' empties the bar.
+            If Value <= myMaximum And Value >= myMinimum Then
                 myValue = Value
                 sizer()
             End If
@@ -51,13 +51,13 @@ Public Class VE_progressbar
         ' A 23-pixel bar gives (23 - 2 - 2) / 3 = 6.33, so each stripe is 6 pixels.
         Dim seg_height As Double = (prb1.Height - (2 * border) - 2) / 3
         Dim seg_width As Double
-        ' At startup Maximum and Minimum are both 0, so this branch skips a 0/0 division.
-        If myValue = 0 Then
+        ' At startup Value, Maximum and Minimum are all 0, so this branch skips a 0/0 division.
+        If myValue = myMinimum Then
             seg_width = 0
         Else
             ' Width scales myValue over the range; with Minimum 0, Maximum 100, Value 50 and a
             ' 288-pixel bar: 50/100 * 286 = 143 pixels.
-            seg_width = ((myValue / (myMaximum - myMinimum)) * (prb1.Width - 2))
+            seg_width = (((myValue - myMinimum) / (myMaximum - myMinimum)) * (prb1.Width - 2))
         End If
         With lblRed
             .Height = CInt(seg_height)
