@@ -272,7 +272,7 @@ Public Class DORMELIN_scenery_package
             Dim zipStream As New ZipOutputStream(myFile) With {.NameTransform = Nothing}
             CabFileNumber = 1
             For Each dir As DORMELIN_folder In mySourceDirectories
-                Dim s1 As String = dir.Path.Replace(mySource, "")
+                Dim relativePath As String = dir.Path.Replace(mySource, "")
                 For Each file As DORMELIN_file In dir.Files
                     If file.CabFileNumber <> CabFileNumber Then
                         CabFileNumber = file.CabFileNumber
@@ -281,7 +281,7 @@ Public Class DORMELIN_scenery_package
                         myFile = New IO.FileStream(filename.Replace(".nl2", "_" & CabFileNumber.ToString("D3")), IO.FileMode.Create)
                         zipStream = New ZipOutputStream(myFile) With {.NameTransform = Nothing}
                     End If
-                    Dim entry As New ZipEntry(s1 & "\" & IO.Path.GetFileName(file.FileName))
+                    Dim entry As New ZipEntry(relativePath & "\" & IO.Path.GetFileName(file.FileName))
                     zipStream.PutNextEntry(entry)
                     RaiseEvent ZipFile(file.FileName)
                     Using f As New IO.FileStream(file.FileName, IO.FileMode.Open, IO.FileAccess.Read)
@@ -307,7 +307,7 @@ Public Class DORMELIN_scenery_package
         Dim DirCollection As New Collection
         Dim previousFullPath As String = Nothing
         Dim directoryFile As DORMELIN_file
-        Dim directoryPath As String = ""
+        Dim targetFilePath As String = ""
         Dim fullPath As String = ""
         ActiveFsX = True
         For Each dir As DORMELIN_folder In mySourceDirectories
@@ -317,34 +317,34 @@ Public Class DORMELIN_scenery_package
                 fullPath = dir.Path & "\" & directoryFile.FileName
                 If fullPath.ToLower.Contains("@fs") Then
                     If FsxDir <> "" Then
-                        directoryPath = FsxDir & fullPath.Replace("@fs", "").Substring(1)
-                        If IsInsideFolder(FsxDir, directoryPath) AndAlso IO.File.Exists(directoryPath) Then
-                            IO.File.Delete(directoryPath)
+                        targetFilePath = FsxDir & fullPath.Replace("@fs", "").Substring(1)
+                        If IsInsideFolder(FsxDir, targetFilePath) AndAlso IO.File.Exists(targetFilePath) Then
+                            IO.File.Delete(targetFilePath)
                         End If
                     End If
                     If EspDir <> "" Then
-                        directoryPath = EspDir & fullPath.Replace("@fs", "").Substring(1)
-                        If IsInsideFolder(EspDir, directoryPath) AndAlso IO.File.Exists(directoryPath) Then
-                            IO.File.Delete(directoryPath)
+                        targetFilePath = EspDir & fullPath.Replace("@fs", "").Substring(1)
+                        If IsInsideFolder(EspDir, targetFilePath) AndAlso IO.File.Exists(targetFilePath) Then
+                            IO.File.Delete(targetFilePath)
                         End If
                     End If
                 ElseIf dir.Path.ToLower.Contains("@mydocs") Then
                     If MyFsxDir <> "" Then
-                        directoryPath = MyFsxDir & fullPath.Replace("@mydocs", "").Substring(1)
-                        If IsInsideFolder(MyFsxDir, directoryPath) AndAlso IO.File.Exists(directoryPath) Then
-                            IO.File.Delete(directoryPath)
+                        targetFilePath = MyFsxDir & fullPath.Replace("@mydocs", "").Substring(1)
+                        If IsInsideFolder(MyFsxDir, targetFilePath) AndAlso IO.File.Exists(targetFilePath) Then
+                            IO.File.Delete(targetFilePath)
                         End If
                     End If
                     If MyEspDir <> "" Then
-                        directoryPath = MyEspDir & fullPath.Replace("@mydocs", "").Substring(1)
-                        If IsInsideFolder(MyEspDir, directoryPath) AndAlso IO.File.Exists(directoryPath) Then
-                            IO.File.Delete(directoryPath)
+                        targetFilePath = MyEspDir & fullPath.Replace("@mydocs", "").Substring(1)
+                        If IsInsideFolder(MyEspDir, targetFilePath) AndAlso IO.File.Exists(targetFilePath) Then
+                            IO.File.Delete(targetFilePath)
                         End If
                     End If
                 Else
-                    directoryPath = fullTargetPath & "\" & directoryFile.FileName
-                    If IsInsideFolder(myInstallPath & "\", directoryPath) AndAlso IO.File.Exists(directoryPath) Then
-                        IO.File.Delete(directoryPath)
+                    targetFilePath = fullTargetPath & "\" & directoryFile.FileName
+                    If IsInsideFolder(myInstallPath & "\", targetFilePath) AndAlso IO.File.Exists(targetFilePath) Then
+                        IO.File.Delete(targetFilePath)
                     End If
                 End If
             Next
@@ -594,15 +594,13 @@ Public Class DORMELIN_scenery_package
             targetFile.Write(buf, 0, bufsize)
             bytesLeft -= bufsize
             myProcessedFileSize += bufsize / NumberOfFsApps
-            Dim myProgress As Integer = myProcessedFileSize * 100 / myTotalFileSize
-            RaiseEvent ProgressIndication(myProgress)
+            RaiseEvent ProgressIndication(myProcessedFileSize * 100 / myTotalFileSize)
         End While
 
         zipStream.Read(buf, 0, bytesLeft)
         targetFile.Write(buf, 0, bytesLeft)
         myProcessedFileSize += bytesLeft / NumberOfFsApps
-        Dim myProgress1 As Integer = myProcessedFileSize * 100 / myTotalFileSize
-        RaiseEvent ProgressIndication(myProgress1)
+        RaiseEvent ProgressIndication(myProcessedFileSize * 100 / myTotalFileSize)
         targetFile.Close()
     End Sub
 
