@@ -199,19 +199,19 @@ Public Class PELVETIX_Main
         LIN_0.Width = 1
         LIN_0.Top = 0
         LIN_0.Left = 0
-        LIN_0.BackColor = System.Drawing.Color.FromArgb(CInt(84), CInt(86), CInt(128))
+        LIN_0.BackColor = System.Drawing.Color.FromArgb(84, 86, 128)
         Dim LIN_1 As New PictureBox
         LIN_1.Height = Me.Height
         LIN_1.Width = 1
         LIN_1.Top = 0
         LIN_1.Left = Me.Width - 1
-        LIN_1.BackColor = System.Drawing.Color.FromArgb(CInt(84), CInt(86), CInt(128))
+        LIN_1.BackColor = System.Drawing.Color.FromArgb(84, 86, 128)
         Dim LIN_2 As New PictureBox
         LIN_2.Height = 1
         LIN_2.Width = Me.Width
         LIN_2.Top = Me.Height - 1
         LIN_2.Left = 0
-        LIN_2.BackColor = System.Drawing.Color.FromArgb(CInt(84), CInt(86), CInt(128))
+        LIN_2.BackColor = System.Drawing.Color.FromArgb(84, 86, 128)
         Me.Controls.Add(LIN_0)
         Me.Controls.Add(LIN_1)
         Me.Controls.Add(LIN_2)
@@ -350,7 +350,7 @@ Public Class PELVETIX_Main
 
     'Show DORMELIN packages in add/remove screen
     Private Sub showNL2000Packages()
-        Dim x As PELVETIX_Installer_package_control
+        Dim myUc As PELVETIX_Installer_package_control
         myTop = 0
         ' myUcs must be assigned before changeUiState(ShowPackages), because that case loops over
         ' it.
@@ -369,24 +369,24 @@ Public Class PELVETIX_Main
                 myPackage.ActiveESP = myEspSceneryCfg.getActivate(myPackage.Name)
             End If
 
-            x = New PELVETIX_Installer_package_control
-            x.Package = myPackage
-            x.EnableFsX(myFsxFound)
-            x.EnableESP(myEspFound)
+            myUc = New PELVETIX_Installer_package_control
+            myUc.Package = myPackage
+            myUc.EnableFsX(myFsxFound)
+            myUc.EnableESP(myEspFound)
 
-            Me.Panel_packages.Controls.Add(x)
-            myUcs.Add(x)
+            Me.Panel_packages.Controls.Add(myUc)
+            myUcs.Add(myUc)
 
-            x.Top = myTop
-            AddHandler x.SetStateFsX, AddressOf SetStateRequestFsX
-            AddHandler x.SetStateESP, AddressOf SetStateRequestESP
+            myUc.Top = myTop
+            AddHandler myUc.SetStateFsX, AddressOf SetStateRequestFsX
+            AddHandler myUc.SetStateESP, AddressOf SetStateRequestESP
 
-            AddHandler x.Selected, AddressOf SelectRequest
-            AddHandler x.Deselected, AddressOf DeselectRequest
+            AddHandler myUc.Selected, AddressOf SelectRequest
+            AddHandler myUc.Deselected, AddressOf DeselectRequest
 
             ' Each row overlaps the one before it by 1 pixel. With a height of 50, the rows sit at
             ' 0, 49 and 98.
-            myTop += x.Height - 1
+            myTop += myUc.Height - 1
         Next
 
         ' This must come after changeUiState(ShowPackages), because that call hides Label_empty.
@@ -406,7 +406,7 @@ Public Class PELVETIX_Main
 
     'Uninstall one DORMELIN pakage
     Private Sub Uninstallrequest(ByVal Package As DORMELIN_scenery_package)
-        Dim Title As String = ""
+        Dim Message As String = ""
         Dim Depends() As String
         For Each myPackage As DORMELIN_scenery_package In myPackages
             ' The package being removed is skipped, so its own entry never blocks its uninstall.
@@ -417,10 +417,10 @@ Public Class PELVETIX_Main
                 If Depends(0) <> "" Then
                     For i = 0 To Depends.Length - 1
                         If Depends(i) = Package.Name Then
-                            If Title = "" Then
-                                Title = "Unable to uninstall  """ & Package.Name & """." & vbCrLf & "Package is required for:" & vbCrLf
+                            If Message = "" Then
+                                Message = "Unable to uninstall  """ & Package.Name & """." & vbCrLf & "Package is required for:" & vbCrLf
                             End If
-                            Title = Title & "  " & myPackage.Name & vbCrLf
+                            Message = Message & "  " & myPackage.Name & vbCrLf
                         End If
                     Next
                 End If
@@ -428,8 +428,8 @@ Public Class PELVETIX_Main
         Next
         ' Uninstall is refused while any other installed package lists this one as a prerequisite.
         ' All such dependents are collected into one message.
-        If Title <> "" Then
-            MsgBox(Title, MsgBoxStyle.OkOnly, "DORMELIN installer")
+        If Message <> "" Then
+            MsgBox(Message, MsgBoxStyle.OkOnly, "DORMELIN installer")
         Else
 
             Me.Cursor = Cursors.WaitCursor
@@ -497,17 +497,17 @@ Public Class PELVETIX_Main
             Next
         End If
 
-        Dim myNL2000Package As String
+        Dim myFilename As String
 
 
         ' Installs run from level 6 down to 0 and uninstalls run from 0 up to 6, so the two orders
         ' mirror each other. A file whose getPriority result falls outside 0..6 is never installed
         ' here.
         For myInstallLevel As Integer = 6 To 0 Step -1
-            For Each myNL2000Package In NL2000Nl2files
-                If getPriority(myNL2000Package) = myInstallLevel Then
+            For Each myFilename In NL2000Nl2files
+                If getPriority(myFilename) = myInstallLevel Then
                     Try
-                        installPackage(myNL2000Package)
+                        installPackage(myFilename)
                     Catch ex As Exception
                         MessageBox.Show(ex.ToString)
                     End Try
@@ -689,7 +689,7 @@ Public Class PELVETIX_Main
         End If
     End Sub
 
-    Private Sub VE_MinMaxExitButtons1_buttonPressedExit() Handles VE_ExitButton.buttonPressedExit
+    Private Sub VE_ExitButton_buttonPressedExit() Handles VE_ExitButton.buttonPressedExit
         ' ShuttingDown stops a running install. myExit ends the wait loops.
         If Not IsNothing(myPackage) Then
             myPackage.ShuttingDown = True
@@ -698,7 +698,7 @@ Public Class PELVETIX_Main
         Application.Exit()
     End Sub
 
-    Private Sub VE_MinMaxExitButtons1_buttonPressedMin() Handles VE_MinButton.buttonPressedMin
+    Private Sub VE_MinButton_buttonPressedMin() Handles VE_MinButton.buttonPressedMin
         Me.WindowState = FormWindowState.Minimized
     End Sub
 
@@ -719,9 +719,7 @@ Public Class PELVETIX_Main
                 Me.Top = Me.Top - 1
             ElseIf myY < e.Y Then
                 Me.Top = Me.Top + 1
-            Else
             End If
-        Else
         End If
     End Sub
 
@@ -729,9 +727,9 @@ Public Class PELVETIX_Main
 
         Dim label As String = "Are you sure you want to uninstall these packages:" & vbCrLf
         For Each myPackage As DORMELIN_scenery_package In myPackages
-            For Each myPackage2 As PELVETIX_Installer_package_control In myUcs
-                If myPackage2.Package.Name = myPackage.Name Then
-                    If myPackage2.IsSelected Then
+            For Each myUc As PELVETIX_Installer_package_control In myUcs
+                If myUc.Package.Name = myPackage.Name Then
+                    If myUc.IsSelected Then
                         label += "   " & myPackage.Name & vbCrLf
                     End If
                 End If
@@ -747,10 +745,10 @@ Public Class PELVETIX_Main
             ' selected package see the current contents. A priority outside 0..6 is never
             ' uninstalled.
             For install_level As Integer = 0 To 6
-                For Each myPackage As PELVETIX_Installer_package_control In myUcs
-                    If myPackage.IsSelected Then
-                        If getPriority(myPackage.Package.FileName) = install_level Then
-                            Uninstallrequest(myPackage.Package)
+                For Each myUc As PELVETIX_Installer_package_control In myUcs
+                    If myUc.IsSelected Then
+                        If getPriority(myUc.Package.FileName) = install_level Then
+                            Uninstallrequest(myUc.Package)
                             readNL2000Packages()
                         End If
                     End If
@@ -771,12 +769,12 @@ Public Class PELVETIX_Main
     ''' </summary>
     Private Sub SelectAll(ByVal value As Boolean, ByVal exceptThis As PELVETIX_Installer_package_control)
         mySelectAll = value
-        For Each myPackage As PELVETIX_Installer_package_control In myUcs
+        For Each myUc As PELVETIX_Installer_package_control In myUcs
             If IsNothing(exceptThis) Then
-                myPackage.SelectControl(mySelectAll, MouseButtons.None)
+                myUc.SelectControl(mySelectAll, MouseButtons.None)
             Else
-                If exceptThis.Package.Name <> myPackage.Package.Name Then
-                    myPackage.SelectControl(mySelectAll, MouseButtons.None)
+                If exceptThis.Package.Name <> myUc.Package.Name Then
+                    myUc.SelectControl(mySelectAll, MouseButtons.None)
                 End If
             End If
         Next
@@ -803,8 +801,8 @@ Public Class PELVETIX_Main
 
                 Label_installed_packages.Visible = True
                 Button_uninstall.Visible = False
-                For Each myPackage As PELVETIX_Installer_package_control In myUcs
-                    If myPackage.IsSelected Then
+                For Each myUc As PELVETIX_Installer_package_control In myUcs
+                    If myUc.IsSelected Then
                         Button_uninstall.Visible = True
                     End If
                 Next
@@ -1078,10 +1076,10 @@ Public Class PELVETIX_Main
     Default Public ReadOnly Property getEulaText(ByVal filename As String) As String
         Get
             Dim myStream As System.IO.Stream
-            Dim myAssmbly As Assembly
-            myAssmbly = Assembly.GetExecutingAssembly()
+            Dim myAssembly As Assembly
+            myAssembly = Assembly.GetExecutingAssembly()
 
-            myStream = myAssmbly.GetManifestResourceStream(Me.GetType(), filename)
+            myStream = myAssembly.GetManifestResourceStream(Me.GetType(), filename)
             Dim s As String = ""
 
 
