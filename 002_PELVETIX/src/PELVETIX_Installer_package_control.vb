@@ -40,7 +40,7 @@ Public Class PELVETIX_Installer_package_control
                 Me.Label_Name.Text = .Name
                 Me.Label_description.Text = .Comment
                 ' The clone gives the picture box its own bitmap instead of sharing the package's.
-                Me.PictureBox1.Image = DirectCast(.Bmp.Clone(), Image)
+                Me.PictureBox1.Image = .Bmp.Clone()
                 If .ActiveFsX = True Then
                     Me.CheckBox1.Checked = True
                     'если включён обязательно, то не нужно убирать inctall для fsx.
@@ -172,23 +172,23 @@ Public Class PELVETIX_Installer_package_control
     End Sub
 
     ''' <summary>
-    ''' ra is the corner radius. Each arc spans 90 degrees, going clockwise from the top-left
-    ''' corner. With re 100 wide and ra 5, the right arcs start at x + 90. A brush of Nothing draws
-    ''' only the outline.
+    ''' radius is the corner radius. Each arc spans 90 degrees, going clockwise from the top-left
+    ''' corner. With bounds 100 wide and radius 5, the right arcs start at x + 90. A brush of
+    ''' Nothing draws only the outline.
     ''' </summary>
-    Private Sub drawCurvedRectangle(gr As Graphics, pe As Pen, br As Brush, re As Rectangle, ra As Single)
-        Dim diameter As Single = ra * 2
+    Private Sub drawCurvedRectangle(graphics As Graphics, pen As Pen, brush As Brush, bounds As Rectangle, radius As Single)
+        Dim diameter As Single = radius * 2
         Dim path As New GraphicsPath()
-        path.AddArc(re.X, re.Y, diameter, diameter, 180, 90)
-        path.AddArc(re.X + (re.Width - diameter), re.Y, diameter, diameter, 270, 90)
-        path.AddArc(re.X + (re.Width - diameter), re.Y + (re.Height - diameter), diameter, diameter, 0, 90)
-        path.AddArc(re.X, re.Y + (re.Height - diameter), diameter, diameter, 90, 90)
+        path.AddArc(bounds.X, bounds.Y, diameter, diameter, 180, 90)
+        path.AddArc(bounds.X + (bounds.Width - diameter), bounds.Y, diameter, diameter, 270, 90)
+        path.AddArc(bounds.X + (bounds.Width - diameter), bounds.Y + (bounds.Height - diameter), diameter, diameter, 0, 90)
+        path.AddArc(bounds.X, bounds.Y + (bounds.Height - diameter), diameter, diameter, 90, 90)
         path.CloseFigure()
         path.FillMode = FillMode.Alternate
-        If Not IsNothing(br) Then
-            gr.FillPath(br, path)
+        If Not IsNothing(brush) Then
+            graphics.FillPath(brush, path)
         End If
-        gr.DrawPath(pe, path)
+        graphics.DrawPath(pen, path)
         path.Dispose()
     End Sub
 

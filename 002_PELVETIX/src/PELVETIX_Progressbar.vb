@@ -7,7 +7,7 @@ Public Class PELVETIX_Progressbar
         Set(ByVal value As Typelib.DORMELIN_scenery_package)
             ' value must not be Nothing, since Name and Bmp are read without a check.
             Label_Name.Text = value.Name
-            PictureBox1.Image = CType(value.Bmp.Clone, Image)
+            PictureBox1.Image = value.Bmp.Clone
         End Set
     End Property
 
